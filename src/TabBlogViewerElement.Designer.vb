@@ -1,0 +1,54 @@
+Partial Class TabBlogViewerElement
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents tbItemTitle As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox12 As System.Windows.Forms.GroupBox
+    Friend WithEvents tbItemLink As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents ButItemThumbnail As System.Windows.Forms.Button
+    Friend WithEvents PanelRSS As System.Windows.Forms.Panel
+    Friend WithEvents ButRSSImageURL As System.Windows.Forms.Button
+    Friend WithEvents tbRSSLanguage As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents tbRSSImageURL As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents tbRSSDescription As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents tbRSSLink As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents tbRSSMaxEntries As System.Windows.Forms.TextBox
+    Friend WithEvents tbRSSTilte As System.Windows.Forms.TextBox
+    Friend WithEvents tbRSSEmailWebMaster As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents tbRSSEmailEditor As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents tbRSSCopyright As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents tbRSSTTL As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents tbRSSCategory As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents CheckBoxRSS As System.Windows.Forms.CheckBox
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents ComboBlog As System.Windows.Forms.ComboBox
+    Friend WithEvents ButNew As System.Windows.Forms.Button
+    Friend WithEvents TabDisplay As System.Windows.Forms.TabPage
+    Friend WithEvents ButNewPage As System.Windows.Forms.Button
+    Friend WithEvents tbItemThumbnail As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents ButFontComment As System.Windows.Forms.Button
+    Friend WithEvents UcLibColorTC_Comment As LMWebCreatorKernelRes11.UCLibColorCombo
+    Friend WithEvents TextMailto As System.Windows.Forms.TextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents TextComment As System.Windows.Forms.TextBox
+End Class
