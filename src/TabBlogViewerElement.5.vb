@@ -10,10 +10,6 @@ Partial Public Class TabBlogViewerElement
 #Region " Variables "
 
 
-
-    Public m_filename As String
-    Private m_modified As String
-
 #End Region
 
 #Region " TreeView Events "
