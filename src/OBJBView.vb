@@ -345,9 +345,9 @@ Public Class OBJBView
                            params(0) & "," & params(1) & "," & params(2) & "," & params(3) & "," & params(4) & "," & params(5) & "," & params(6) & ","
 
     If m_blogname = "" Then
-      buffer = buffer & ""","
+      buffer = buffer & """"","
     Else
-      Dim str = "" & m_blogname & ","
+      Dim str = """" & m_blogname & ""","
       buffer = buffer & str
     End If
 
