@@ -1,11 +1,16 @@
-''' <summary>What the editor makes for an object: a kernel on a new web folder, the object and its OBJBView, Init'ed.</summary>
+''' <summary>
+''' What the editor makes for an object: a kernel on a new web folder, the object and its OBJBView,
+''' Init'ed; and, when a test opens it, the blog editor tab in a shown window.
+''' </summary>
 Public Class Site
     Implements IDisposable
 
-    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "blogsite-" & Guid.NewGuid().ToString("N"))
+    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "blogsite-" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
     Public ReadOnly Kernel As CLMKernel
     Public ReadOnly Obj As CLMObject
     Public ReadOnly View As New OBJBView
+    Public Window As Form
+    Public Editor As TabBlogViewerElement
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
@@ -15,10 +20,43 @@ Public Class Site
     End Sub
 
     Public Function FilePath(ByVal name As String) As String
-        Return Path.Combine(Folder, name)
+        Return Folder & name
     End Function
 
+    ''' <summary>Writes a blog settings file as the editor saves it.</summary>
+    Public Sub WriteBlog(ByVal name As String, ByVal title As String, Optional ByVal rss As Boolean = False)
+        File.WriteAllText(FilePath(name & ".blog"), "<rss_feed><MaxEntries>5</MaxEntries><GenerateRSS>" & rss & "</GenerateRSS>" & _
+                          "<title><![CDATA[" & title & "]]></title><link><![CDATA[https://example.org/]]></link><ttl>60</ttl></rss_feed>")
+    End Sub
+
+    ''' <summary>Shows the blog editor tab as the editor does, through ShowTabElement.</summary>
+    Public Function OpenEditor() As TabBlogViewerElement
+        Window = New Form With {.ClientSize = New Size(460, 640)}
+        Dim tabs As New TabControl With {.Dock = DockStyle.Fill}
+        Dim page As New TabPage("Blog")
+        tabs.TabPages.Add(page)
+        Window.Controls.Add(tabs)
+        View.ShowTabElement(page)
+        Window.Show()
+        Application.DoEvents()
+        Editor = CType(page.Controls(0), TabBlogViewerElement)
+        Return Editor
+    End Function
+
+    ''' <summary>The control of the editor with that name.</summary>
+    Public Function Ctl(Of T As Control)(ByVal name As String) As T
+        Return CType(Editor.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>Closes the editor as the host does when the object goes: Destroy.</summary>
+    Public Sub CloseEditor()
+        View.Destroy()
+        Window.Dispose()
+        Window = Nothing
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        If Window IsNot Nothing Then CloseEditor()
         Directory.Delete(Folder, True)
     End Sub
 End Class
