@@ -476,6 +476,7 @@ Public Class OBJBView
   Public Overrides Sub Destroy()
     MyBase.Destroy()
     If Not m_tabelem Is Nothing Then
+      m_tabelem.Finish()
       m_tabelem.Dispose()
       m_tabelem = Nothing
     End If

@@ -23,7 +23,7 @@ Partial Public Class TabBlogViewerElement
 
     Private m_blnInitDone As Boolean = False
 
-    Private m_ResMan As New ResourceManager("CalviRen.strings", Me.GetType().Assembly)
+    Public m_ResMan As New ResourceManager("CalviRen.strings", Me.GetType().Assembly)
     Private lmutilrestool As New LMUtilRes11.ClassTool
 
     Private m_modified2 As Boolean = False

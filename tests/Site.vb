@@ -29,6 +29,22 @@ Public Class Site
                           "<title><![CDATA[" & title & "]]></title><link><![CDATA[https://example.org/]]></link><ttl>60</ttl></rss_feed>")
     End Sub
 
+    ''' <summary>Writes a month archive "blog_MM_YYYY.xml" with an item for each title, on days 1, 2, ...</summary>
+    Public Sub WriteArchive(ByVal blog As String, ByVal month As Integer, ByVal year As Integer, ByVal ParamArray titles As String())
+        Dim items = titles.Select(Function(t, i) "<item><title>" & t & "</title><link>./page.html</link><description>Text of " & t & "</description>" & _
+                                      "<pubDate>" & New DateTime(year, month, i + 1, 10, 0, 0).ToString("r") & "</pubDate></item>")
+        File.WriteAllText(FilePath(blog & "_" & month.ToString("00") & "_" & year & ".xml"), "<blog><channel>" & String.Concat(items) & "</channel></blog>")
+    End Sub
+
+    ''' <summary>Lets the window's messages and timers run for a while, or until done says so.</summary>
+    Public Shared Sub Pump(ByVal milliseconds As Integer, Optional ByVal done As Func(Of Boolean) = Nothing)
+        Dim until = DateTime.Now.AddMilliseconds(milliseconds)
+        While DateTime.Now < until AndAlso (done Is Nothing OrElse Not done())
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
     ''' <summary>Shows the blog editor tab as the editor does, through ShowTabElement.</summary>
     Public Function OpenEditor() As TabBlogViewerElement
         Window = New Form With {.ClientSize = New Size(460, 640)}
@@ -38,7 +54,8 @@ Public Class Site
         Window.Controls.Add(tabs)
         View.ShowTabElement(page)
         Window.Show()
-        Application.DoEvents()
+        ' The first tick of the editor's timer fills the blog list anew and reloads the blog: let it pass.
+        Pump(300)
         Editor = CType(page.Controls(0), TabBlogViewerElement)
         Return Editor
     End Function
