@@ -320,6 +320,8 @@ Public Class OBJBView
   Public Function GetGenerateRSSInBlog() As Boolean
     Try
       Dim fi As New IO.FileInfo(m_kernel.WebPath & m_blogname & ".blog")
+      ' FileOpen in Binary mode creates a missing file: an empty .blog would appear in the web folder.
+      If Not fi.Exists Then Return False
       Dim fno As Integer = FreeFile()
       ' LockWrite blocks other writers while the file is read.
       FileOpen(fno, m_kernel.WebPath & m_blogname & ".blog", OpenMode.Binary, OpenAccess.Read, OpenShare.LockWrite)

@@ -11,7 +11,7 @@ Namespace KernFileIO
         ''' <summary>Opens file to write it anew, or to read it from its first record.</summary>
         Public Sub New(ByVal file As String, ByVal write As Boolean)
             If write Then
-                m_writer = New StreamWriter(file, False, Text.Encoding.UTF8)
+                m_writer = New StreamWriter(file, False, New Text.UTF8Encoding(False))
             Else
                 m_reader = New StreamReader(file, Text.Encoding.UTF8)
             End If

@@ -22,6 +22,7 @@ Public Class PublishTests
             Assert.Equal(Color.FromArgb(&HC0, &H39, &H2B).ToArgb(), bmp.GetPixel(100, 20).ToArgb())
             Assert.Equal(Color.FromArgb(&HDC, &HE6, &HF0).ToArgb(), bmp.GetPixel(200, 150).ToArgb())
             Assert.Equal(bmp.GetPixel(100, 20), bmp.GetPixel(5, 5))
+            Assert.False(File.Exists(site.FilePath("news.blog")))
 
             ' The icon needs both the feed file and <GenerateRSS>True in the blog file.
             File.WriteAllText(site.FilePath("news_brss.xml"), "<rss/>")
