@@ -27,6 +27,8 @@ Public Class HostForm
     Public Sub New(ByVal folder As String)
         Directory.CreateDirectory(folder)
         m_folder = Path.GetFullPath(folder)
+        ' The editor works in the site's folder.
+        Environment.CurrentDirectory = m_folder
         m_kernel = New CLMKernel(m_folder)
         m_obj = New CLMObject(m_kernel, "BlogViewer1")
         m_view.Init(m_obj)

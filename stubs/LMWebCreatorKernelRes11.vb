@@ -161,9 +161,11 @@ Namespace LMWebCreatorKernelRes11
 
     ''' <summary>The editor's page library.</summary>
     Public Class Util
-        ''' <summary>Asks the file of a new page (extension .pag); its published pages end in webExtension.</summary>
+        ''' <summary>Asks the file of a new page (extension .pag), from the current folder, the site's;
+        ''' its published pages end in webExtension.</summary>
         Public Function GetNewPageFromLibrairie(ByVal owner As IWin32Window, ByRef pageFile As String, ByRef webExtension As String) As Boolean
             Using dlg As New SaveFileDialog
+                dlg.InitialDirectory = Environment.CurrentDirectory
                 dlg.Filter = "Page (*.pag)|*.pag"
                 dlg.DefaultExt = "pag"
                 If dlg.ShowDialog(owner) <> DialogResult.OK Then Return False
