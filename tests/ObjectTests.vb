@@ -40,23 +40,9 @@ Public Class ObjectTests
 
     <Fact> Public Sub SaveThenLoadGivesBackEveryField()
         Using site As New Site
-            Dim v = site.View
-            v.m_blogname = ""
-            v.m_textcomment = "Comments"
-            v.m_mailto = "me@example.org"
-            v.m_color_bkc_objet = "Color3"
-            v.m_color_bkc_item = "GlobalColor2"
-            v.m_color_tc_date = "Color1"
-            v.m_color_tc_title = "Color4"
-            v.m_color_tc_description = "Color7"
-            v.m_color_tc_comment = "ARGB:FF102030"
-            v.m_lfdate.fontStr = "Courier,-12,400,1"
-            v.m_lftitle.fontStr = "Times,-24,700,0"
-            v.m_lfdescription.fontStr = "Verdana,-14,400,0"
-            v.m_lfcomment.fontStr = "Georgia,-10,700,1"
-            v.m_item_border = True
-            v.m_thumbnail_border = False
-            Dim lines = SaveToFile(v, site.FilePath("obj.dat"))
+            site.ChangeEverySetting()
+            site.View.m_blogname = ""
+            Dim lines = SaveToFile(site.View, site.FilePath("obj.dat"))
             Assert.Equal("NULL", lines(0))
             Assert.Equal("1 0 0 0", lines.Last())
 
@@ -64,15 +50,7 @@ Public Class ObjectTests
             other.Init(site.Obj)
             other.m_blogname = "stale"
             Assert.True(LoadFromFile(other, site.FilePath("obj.dat")))
-            Assert.Equal("", other.m_blogname)
-            Assert.Equal("Comments", other.m_textcomment)
-            Assert.Equal("me@example.org", other.m_mailto)
-            Assert.Equal({"Color3", "GlobalColor2", "Color1", "Color4", "Color7", "ARGB:FF102030"}, _
-                         {other.m_color_bkc_objet, other.m_color_bkc_item, other.m_color_tc_date, other.m_color_tc_title, other.m_color_tc_description, other.m_color_tc_comment})
-            Assert.Equal({"Courier,-12,400,1", "Times,-24,700,0", "Verdana,-14,400,0", "Georgia,-10,700,1"}, _
-                         {other.m_lfdate.fontStr, other.m_lftitle.fontStr, other.m_lfdescription.fontStr, other.m_lfcomment.fontStr})
-            Assert.True(other.m_item_border)
-            Assert.False(other.m_thumbnail_border)
+            Assert.Equal(Site.Settings(site.View), Site.Settings(other))
         End Using
     End Sub
 

@@ -91,14 +91,10 @@ Public Class PublishTests
     <Fact> Public Sub ExportToDHTMLWritesAScriptCallThatParses()
         Using site As New Site
             Dim v = site.View
-            v.m_blogname = "news"
-            v.m_textcomment = "Comments"
-            v.m_mailto = "me@example.org"
+            site.ChangeEverySetting()
             v.m_color_tc_title = "NoSuchColor"
-            v.m_thumbnail_border = False
-            v.m_lfdate.fontStr = "Courier,-12,400,1"
-            Assert.Equal("[1,2,3,4,5,6,7,""news"",""#FFFFFF"",""#333333"","""",""#333333"",""#333333"",1,0," & _
-                         """Courier"",9,0,1,""Arial"",14,1,0,""Arial"",10,0,0,""Arial"",8,0,0,""Comments"",""me@example.org"",0,0]", RunScriptCall(site))
+            Assert.Equal("[1,2,3,4,5,6,7,""news"",""#DCE6F0"",""#000000"","""",""#2E8B57"",""#102030"",1,0,""Courier"",9,0,1," & _
+                         """Times"",18,1,0,""Verdana"",10,0,0,""Georgia"",8,1,1,""Comments"",""me@example.org"",0,0]", RunScriptCall(site))
 
             v.m_blogname = ""
             v.m_textcomment = ""
@@ -127,29 +123,11 @@ Public Class PublishTests
 
     <Fact> Public Sub CopyFromTakesEverySetting()
         Using site As New Site
-            Dim v = site.View
-            v.m_blogname = "news"
-            v.m_textcomment = "c"
-            v.m_mailto = "m"
-            v.m_color_bkc_objet = "Color1"
-            v.m_color_bkc_item = "Color2"
-            v.m_color_tc_date = "Color3"
-            v.m_color_tc_title = "Color4"
-            v.m_color_tc_description = "Color5"
-            v.m_color_tc_comment = "Color7"
-            v.m_lfdate.fontStr = "A,-1,400,0"
-            v.m_lftitle.fontStr = "B,-2,400,0"
-            v.m_lfdescription.fontStr = "C,-3,400,0"
-            v.m_lfcomment.fontStr = "D,-4,400,0"
-            v.m_item_border = False
-            v.m_thumbnail_border = False
+            site.ChangeEverySetting()
             Dim copy As New OBJBView
             copy.Init(New CLMObject(site.Kernel, "BlogViewer2"))
-            copy.CopyFrom(v)
-            Assert.Equal({"news", "c", "m", "Color1", "Color2", "Color3", "Color4", "Color5", "Color7", "A,-1,400,0", "B,-2,400,0", "C,-3,400,0", "D,-4,400,0", "False", "False"}, _
-                         {copy.m_blogname, copy.m_textcomment, copy.m_mailto, copy.m_color_bkc_objet, copy.m_color_bkc_item, copy.m_color_tc_date, copy.m_color_tc_title, _
-                          copy.m_color_tc_description, copy.m_color_tc_comment, copy.m_lfdate.fontStr, copy.m_lftitle.fontStr, copy.m_lfdescription.fontStr, _
-                          copy.m_lfcomment.fontStr, copy.m_item_border.ToString(), copy.m_thumbnail_border.ToString()})
+            copy.CopyFrom(site.View)
+            Assert.Equal(Site.Settings(site.View), Site.Settings(copy))
         End Using
     End Sub
 

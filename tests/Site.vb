@@ -19,6 +19,33 @@ Public Class Site
         View.Init(Obj)
     End Sub
 
+    ''' <summary>Gives every setting of the object a value other than its default.</summary>
+    Public Sub ChangeEverySetting()
+        Dim v = View
+        v.m_blogname = "news"
+        v.m_textcomment = "Comments"
+        v.m_mailto = "me@example.org"
+        v.m_color_bkc_objet = "Color3"
+        v.m_color_bkc_item = "GlobalColor2"
+        v.m_color_tc_date = "Color1"
+        v.m_color_tc_title = "Color4"
+        v.m_color_tc_description = "Color7"
+        v.m_color_tc_comment = "ARGB:FF102030"
+        v.m_lfdate.fontStr = "Courier,-12,400,1"
+        v.m_lftitle.fontStr = "Times,-24,700,0"
+        v.m_lfdescription.fontStr = "Verdana,-14,400,0"
+        v.m_lfcomment.fontStr = "Georgia,-10,700,1"
+        v.m_item_border = True
+        v.m_thumbnail_border = False
+    End Sub
+
+    ''' <summary>Every setting of an object, as text.</summary>
+    Public Shared Function Settings(ByVal v As OBJBView) As String()
+        Return {v.m_blogname, v.m_textcomment, v.m_mailto, v.m_color_bkc_objet, v.m_color_bkc_item, v.m_color_tc_date, v.m_color_tc_title, _
+                v.m_color_tc_description, v.m_color_tc_comment, v.m_lfdate.fontStr, v.m_lftitle.fontStr, v.m_lfdescription.fontStr, _
+                v.m_lfcomment.fontStr, v.m_item_border.ToString(), v.m_thumbnail_border.ToString()}
+    End Function
+
     Public Function FilePath(ByVal name As String) As String
         Return Folder & name
     End Function
