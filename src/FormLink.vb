@@ -1,13 +1,10 @@
 ''' <summary>
 ''' Asks the address of the link that the selected text of an article becomes. The caller reads
-''' tbLink after OK.
+''' tbLink after OK. f, the editor tab that opens it, is taken as FormBlogName takes it.
 ''' </summary>
 Public Class FormLink
-    Private m_formparent As Object
-
     Public Sub New(ByRef f As Object)
         MyBase.New()
         InitializeComponent()
-        m_formparent = f
     End Sub
 End Class
