@@ -29,13 +29,15 @@ Public Class Dialogs
     End Property
 
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
-        Dim dialog = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-        If dialog Is Nothing Then Return
-        If m_seen.ContainsKey(dialog) Then
+        Dim open = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToList()
+        Dim dialog = open.LastOrDefault(Function(f) Not m_seen.ContainsKey(f))
+        If dialog Is Nothing Then
             ' An answer that left its dialog open (it failed) must not hang the test.
-            If DateTime.Now - m_seen(dialog) < TimeSpan.FromSeconds(5) Then Return
-            Messages.Add("left open: " & dialog.Name)
-            dialog.DialogResult = DialogResult.Cancel
+            For Each stale In open.Where(Function(f) DateTime.Now - m_seen(f) > TimeSpan.FromSeconds(5))
+                Messages.Add("left open: " & stale.Name)
+                m_seen(stale) = DateTime.Now
+                stale.DialogResult = DialogResult.Cancel
+            Next
             Return
         End If
         m_seen.Add(dialog, DateTime.Now)
