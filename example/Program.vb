@@ -75,9 +75,9 @@ Public Class HostForm
     End Sub
 
     Private Sub Kernel_PropertyChanged(ByVal objectname As String) Handles m_kernel.PropertyChanged
+        ' Repainting the preview updates the title too.
         m_preview.Invalidate()
         m_properties.Refresh()
-        UpdateTitle()
     End Sub
 
     Private Sub Preview_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
