@@ -2,8 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Answers, one after the other, the modal dialogs that a test's action opens: a timer ticks in their
-''' message loop and hands the newest one to the next answer. A dialog that no answer is left for, or that an
-''' answer left open, is cancelled and noted in Messages, so that a test never hangs on it.
+''' message loop and hands the newest one, once it is ready, to the next answer. A dialog that no answer is left
+''' for, or that an answer left open, is cancelled and noted in Messages, so that a test never hangs on it.
 ''' </summary>
 Public Class Dialogs
     Implements IDisposable
@@ -11,6 +11,7 @@ Public Class Dialogs
     Private ReadOnly m_timer As New Timer With {.Interval = 30}
     Private ReadOnly m_answers As New Queue(Of Action(Of Form))
     Private ReadOnly m_seen As New Dictionary(Of Form, DateTime)
+    Private ReadOnly m_listed As New Dictionary(Of Form, Boolean)
     ''' <summary>The texts of the message boxes shown, in order; "unanswered: ..." for one cancelled.</summary>
     Public ReadOnly Messages As New List(Of String)
 
@@ -33,13 +34,14 @@ Public Class Dialogs
         Dim dialog = open.LastOrDefault(Function(f) Not m_seen.ContainsKey(f))
         If dialog Is Nothing Then
             ' An answer that left its dialog open (it failed) must not hang the test.
-            For Each stale In open.Where(Function(f) DateTime.Now - m_seen(f) > TimeSpan.FromSeconds(5))
+            For Each stale In open.Where(Function(f) DateTime.Now - m_seen(f) > TimeSpan.FromSeconds(5) AndAlso Ready(f))
                 Messages.Add("left open: " & stale.Name)
                 m_seen(stale) = DateTime.Now
                 stale.DialogResult = DialogResult.Cancel
             Next
             Return
         End If
+        If Not Ready(dialog) Then Return
         m_seen.Add(dialog, DateTime.Now)
         If m_answers.Count = 0 Then
             Messages.Add("unanswered: " & If(Text(dialog), dialog.Name))
@@ -50,6 +52,28 @@ Public Class Dialogs
             dialog.BeginInvoke(New Action(Sub() answer(dialog)))
         End If
     End Sub
+
+    ''' <summary>
+    ''' Whether a dialog may be answered or closed. Mono's file dialog lists its folder on a thread, which queues the
+    ''' filling of the list, and that starts a thread that draws the thumbnails of the pictures listed: it holds a lock
+    ''' while it waits for this thread to draw one, and closing the dialog waits for that lock, so that the two would
+    ''' wait for each other. A file dialog is ready once its list is filled and this thread holds that lock, which it
+    ''' keeps, so that no thumbnail is drawn any more.
+    ''' </summary>
+    Private Function Ready(ByVal f As Form) As Boolean
+        If f.GetType().Name <> "DialogForm" OrElse Not TypeOf Field(f, "owner") Is FileDialog Then Return True
+        Dim view = Field(Field(f, "owner"), "mwfFileView")
+        Dim worker = CType(Field(Field(view, "vfs"), "worker"), Threading.Thread)
+        If worker IsNot Nothing AndAlso worker.IsAlive Then Return False
+        ' The list is filled by a call that the ended thread queued: a call queued now runs after it.
+        If Not m_listed.ContainsKey(f) Then
+            m_listed.Add(f, False)
+            f.BeginInvoke(New Action(Sub() m_listed(f) = True))
+        End If
+        If Not m_listed(f) Then Return False
+        Dim thumbnails = Field(view, "thumbCreator")
+        Return thumbnails Is Nothing OrElse Threading.Monitor.TryEnter(Field(thumbnails, "lockobject"))
+    End Function
 
     Private Shared Function Field(ByVal owner As Object, ByVal name As String) As Object
         Dim t = owner.GetType()
