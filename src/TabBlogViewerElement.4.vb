@@ -267,11 +267,8 @@ Partial Public Class TabBlogViewerElement
 
    Private Sub ChooseFontNoColorStr(ByRef fontstr As String)
       Dim form As New FormChooseFont(m_kernel)
-      Dim oldfontstr As String = fontstr
       ' The dialog writes the chosen font back through the ByRef argument into the model field.
       form.ChooseFontNoColorStr(fontstr)
-      ' The model field takes the font only when this returns, so the undo step keeps the old one.
-      If fontstr <> oldfontstr Then m_kernel.PushUndoModifyObject(m_objwrp, False)
    End Sub
 
    Private Sub Panel3_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)

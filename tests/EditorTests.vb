@@ -247,7 +247,7 @@ Public Class EditorTests
         End Using
     End Sub
 
-    <Fact> Public Sub EachDisplayChangeUpdatesTheObjectAndPushesOneUndoStep()
+    <Fact> Public Sub EachDisplayChangeUpdatesTheObjectAndItsPreview()
         Using site As New Site
             site.WriteBlog("news", "News feed")
             site.View.m_blogname = "news"
@@ -271,11 +271,12 @@ Public Class EditorTests
                 site.Ctl(Of Button)("ButFontDate").PerformClick()
             End Using
             Assert.Equal(-32, site.View.m_lfdate.lfHeight)
-            Assert.Equal({2, 2}, {steps.Count, repaints})
+            ' A font pushes no undo step of its own; colours, borders and the comment do.
+            Assert.Equal({1, 2}, {steps.Count, repaints})
 
             site.Ctl(Of CheckBox)("CheckBoxBorder").Checked = False
             Assert.False(site.View.m_item_border)
-            Assert.Equal({3, 3}, {steps.Count, repaints})
+            Assert.Equal({2, 3}, {steps.Count, repaints})
 
             site.Ctl(Of TabControl)("TabControl1").SelectedTab = site.Ctl(Of TabPage)("TabEntries")
             Dim comment = site.Ctl(Of TextBox)("TextComment")
@@ -290,7 +291,7 @@ Public Class EditorTests
                 Assert.Equal({Res("RES_BADTEXTCOMMENT")}, d.Messages)
             End Using
             Assert.Equal("Write to us", site.View.m_textcomment)
-            Assert.Equal(4, steps.Count)
+            Assert.Equal(3, steps.Count)
         End Using
     End Sub
     <Fact> Public Sub ClosingTheEditorSavesTheBlogItsArchivesAndItsFeed()
