@@ -113,6 +113,11 @@ Public Class HostForm
         m_preview.Invalidate()
     End Sub
 
+    ' Mono checks every field when the window closes; the disabled ones, of a blog not made yet, are left out.
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateChildren(ValidationConstraints.Enabled)
+    End Function
+
     Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
         m_view.Destroy()
         Dim fio As New KernFileIO.KernFileIO(ObjectFile, True)
