@@ -194,7 +194,9 @@ Public Class OBJBView
     ' The background is filled only when the palette lookup reports 1. The text colours below are
     ' used whatever the lookup reports.
     If dummyd = 1 Then
-      graf.FillRectangle(New SolidBrush(Color.FromArgb(255, r, v, b)), xi, yi, wi, hi)
+      Using brush As New SolidBrush(Color.FromArgb(255, r, v, b))
+        graf.FillRectangle(brush, xi, yi, wi, hi)
+      End Using
     End If
 
     ''''''''''''''''''''''''''''''''
@@ -202,13 +204,16 @@ Public Class OBJBView
     ''''''''''''''''''''''''''''''''
     m_kernel.FindColorInPalette(m_color_bkc_item, dummyd, r, v, b, idummy, -1)
     If dummyd = 1 Then
-      graf.FillRectangle(New SolidBrush(Color.FromArgb(255, r, v, b)), xi - 1, yi + hi_header_footer, wi + 1, hi_body)
+      Using brush As New SolidBrush(Color.FromArgb(255, r, v, b))
+        graf.FillRectangle(brush, xi - 1, yi + hi_header_footer, wi + 1, hi_body)
+      End Using
       If m_item_border Then graf.DrawRectangle(Pens.Black, xi - 1, yi + hi_header_footer, wi, hi_body - 1)
     End If
 
     Dim pen = New Pen(Color.Black)
     pen.DashStyle = Drawing2D.DashStyle.Dash
     graf.DrawRectangle(pen, xi, yi, wi - 1, hi - 1)
+    pen.Dispose()
 
 
     ' Date
@@ -247,6 +252,10 @@ Public Class OBJBView
     TextRenderer.DrawText(graf, m_textcomment, fontcomment, _
                           New Point(xi, yi + hi_header_footer + hi_body - heightcomment - 1), _
                           Color.FromArgb(r, v, b), TextFormatFlags.NoPrefix)
+    fontdate.Dispose()
+    fonttitle.Dispose()
+    fontdesc.Dispose()
+    fontcomment.Dispose()
 
     ' dummyd still holds the result of the last palette lookup, which is for the comment colour.
     ' Reordering the lookups above would change when the thumbnail placeholder is drawn.
@@ -254,7 +263,7 @@ Public Class OBJBView
       Dim w = 40
       Dim h = 30
       ' This draws a 40×30 placeholder 5 pixels from the right edge, level with the title row.
-      graf.FillRectangle(New SolidBrush(Color.White), xi + wi - w - 5, yi + hi_header_footer + 2 + heightdate + 2, w, h)
+      graf.FillRectangle(Brushes.White, xi + wi - w - 5, yi + hi_header_footer + 2 + heightdate + 2, w, h)
       If m_thumbnail_border Then graf.DrawRectangle(Pens.Black, xi + wi - w - 5, yi + hi_header_footer + 2 + heightdate + 2, w - 1, h - 1)
     End If
 
@@ -331,6 +340,8 @@ Public Class OBJBView
       ' counts as False.
       If strFile.IndexOf("<GenerateRSS>True") >= 0 Then Return True
     Catch ex As Exception
+      ' A read that fails closes the file it opened.
+      FileClose()
       Return False
     End Try
     Return False
@@ -437,14 +448,14 @@ Public Class OBJBView
     If m_textcomment = "" Then
       buffer = buffer & """"","
     Else
-      Dim str = """" & m_textcomment & ""","
+      Dim str = """" & m_textcomment.Replace("\", "\\").Replace("""", "\""").Replace(vbCr, "\r").Replace(vbLf, "\n") & ""","
       buffer = buffer & str
     End If
 
     If m_mailto = "" Then
       buffer = buffer & """"","
     Else
-      Dim str = """" & m_mailto & ""","
+      Dim str = """" & m_mailto.Replace("\", "\\").Replace("""", "\""").Replace(vbCr, "\r").Replace(vbLf, "\n") & ""","
       buffer = buffer & str
     End If
 

@@ -454,13 +454,12 @@ Partial Public Class TabBlogViewerElement
       ' No copy is made when source and target are the same path, ignoring case.
       If sfole.ToLower <> dfile.ToLower Then
          ' GIF, JPEG and PNG are copied as they are, overwriting any existing file. Other formats
-         ' are converted to JPEG by replacing the last three characters, so "photo.bmp" becomes
-         ' "photo.jpg".
+         ' are converted to JPEG by replacing the extension, so "photo.tiff" becomes "photo.jpg".
          If fi.Extension.ToLower = ".gif" Or fi.Extension.ToLower = ".jpg" Or fi.Extension.ToLower = ".jpeg" Or fi.Extension.ToLower = ".png" Then
             fi.CopyTo(dfile, True)
          Else
             bmp = New CBmp(sfole)
-            dfile = Mid(dfile, 1, dfile.Length - 3) & "jpg"
+            dfile = Mid(dfile, 1, dfile.Length - fi.Extension.Length) & ".jpg"
             bmp.Export(dfile, Drawing.Imaging.ImageFormat.Jpeg)
          End If
       End If
@@ -541,7 +540,7 @@ Partial Public Class TabBlogViewerElement
             fi.CopyTo(dfile, True)
          Else
             bmp = New CBmp(sfole)
-            dfile = Mid(dfile, 1, dfile.Length - 3) & "jpg"
+            dfile = Mid(dfile, 1, dfile.Length - fi.Extension.Length) & ".jpg"
             bmp.Export(dfile, Drawing.Imaging.ImageFormat.Jpeg)
          End If
       End If
@@ -578,7 +577,10 @@ Partial Public Class TabBlogViewerElement
       ' The first open application form is used as the dialog owner.
       Dim win As Form = System.Windows.Forms.Application.OpenForms(0)
       Dim res As DialogResult = form.ShowDialog(win)
-      If res = DialogResult.Cancel Then Exit Sub
+      If res = DialogResult.Cancel Then
+         form.Dispose()
+         Exit Sub
+      End If
 
       Dim strlink As String = form.tbLink.Text
       strlink = strlink.Trim()

@@ -528,7 +528,7 @@ Partial Public Class TabBlogViewerElement
         FileName = m_filename.Replace(".blog", "_brss.xml")
 
         Dim xmlfileclass As New IO.FileInfo(FileName)
-        FileName = PathUtilities.ValidateNameForFTP(xmlfileclass.DirectoryName & "\", FileName)
+        FileName = xmlfileclass.DirectoryName & "\" & PathUtilities.ValidateNameForFTP(xmlfileclass.DirectoryName & "\", xmlfileclass.Name)
 
         Dim doc As New XmlDocument
 

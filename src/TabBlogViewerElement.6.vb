@@ -145,6 +145,7 @@ Partial Public Class TabBlogViewerElement
 
         Dim fiwork = New System.IO.FileInfo(Me.m_filename)
         Dim reel_basefilename As String = Mid$(fiwork.Name, 1, fiwork.Name.Length - fiwork.Extension.Length)
+        reel_basefilename = ValidateNameForFTP("", reel_basefilename)
         basefilename = reel_basefilename & "_*.xml"
 
         Dim dirwork = New System.IO.DirectoryInfo(fiwork.DirectoryName)
@@ -266,6 +267,10 @@ Partial Public Class TabBlogViewerElement
         If Me.m_modified Then
             Dim result As Microsoft.VisualBasic.MsgBoxResult = MsgBox(Me.m_ResMan.GetString("RES_NOTSAVE"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, Me.m_ResMan.GetString("RES_WARNING"))
             If result = Microsoft.VisualBasic.MsgBoxResult.Cancel Then
+                ' The list shows the loaded blog again, without asking anew.
+                RemoveHandler ComboBlog.SelectedIndexChanged, AddressOf ComboBlog_SelectedIndexChanged
+                Me.ComboBlog.SelectedItem = Me.m_blogviewer.m_blogname
+                AddHandler ComboBlog.SelectedIndexChanged, AddressOf ComboBlog_SelectedIndexChanged
                 Exit Sub
             ElseIf result = Microsoft.VisualBasic.MsgBoxResult.Yes Then
                 Me.SaveFiles()
@@ -302,6 +307,7 @@ Partial Public Class TabBlogViewerElement
         If Me.m_blogviewer.m_blogname <> "" Then
             Dim frm As FormBlogName = New FormBlogName(Me)
             If (frm.ShowDialog() = DialogResult.Cancel) Then
+                frm.Dispose()
                 Exit Sub
             End If
             blogname = frm.txtBlogName.Text

@@ -6,22 +6,18 @@ Imports LMHypKernelWrp11
 Namespace LMWebCreatorCommon
 
     Public Module PathUtilities
-        ''' <summary>Makes the part of name after folder safe for FTP: every character but letters, digits,
-        ''' "_", ".", "-" and path separators becomes "_". The folder part, where name starts with it, is kept.</summary>
+        ''' <summary>Makes name, a name in folder, safe for FTP: every character but letters, digits,
+        ''' "_", ".", "-" and path separators becomes "_".</summary>
         Public Function ValidateNameForFTP(ByVal folder As String, ByVal name As String) As String
-            Dim head As String = ""
-            If folder <> "" AndAlso name.Replace("\", "/").StartsWith(folder.Replace("\", "/"), StringComparison.OrdinalIgnoreCase) Then
-                head = name.Substring(0, folder.Length)
-            End If
             Dim rest As New Text.StringBuilder
-            For Each c As Char In name.Substring(head.Length)
+            For Each c As Char In name
                 If (c >= "a"c AndAlso c <= "z"c) OrElse (c >= "A"c AndAlso c <= "Z"c) OrElse (c >= "0"c AndAlso c <= "9"c) OrElse "_.-/\".IndexOf(c) >= 0 Then
                     rest.Append(c)
                 Else
                     rest.Append("_"c)
                 End If
             Next
-            Return head & rest.ToString()
+            Return rest.ToString()
         End Function
 
         ''' <summary>The path of file relative to the folder basePath, as ".\sub\page.ext".</summary>

@@ -80,11 +80,16 @@ Public Class EditorTests
             Assert.Equal("01 - March", tree.Nodes(0).Nodes(0).Text)
 
             site.Ctl(Of TextBox)("tbRSSTilte").Text = "Latest news"
+            Dim combo = site.Ctl(Of ComboBox)("ComboBlog")
             Dim d As Dialogs = Nothing
-            d = New Dialogs(Sub(f) d.Reply(DialogResult.Yes)(f))
+            d = New Dialogs(Sub(f) d.Reply(DialogResult.Cancel)(f), Sub(f) d.Reply(DialogResult.Yes)(f))
             Using d
-                site.Ctl(Of ComboBox)("ComboBlog").SelectedItem = "diary"
-                Assert.Equal({Res("RES_NOTSAVE")}, d.Messages)
+                ' Cancel keeps the blog loaded, and the list shows it again.
+                combo.SelectedItem = "diary"
+                Assert.Equal({"news", "news", "Latest news"}, {combo.SelectedItem, site.View.m_blogname, site.Ctl(Of TextBox)("tbRSSTilte").Text})
+                Assert.Single(d.Messages)
+                combo.SelectedItem = "diary"
+                Assert.Equal({Res("RES_NOTSAVE"), Res("RES_NOTSAVE")}, d.Messages)
             End Using
             Assert.Contains("<![CDATA[Latest news]]>", IO.File.ReadAllText(site.FilePath("news.blog")))
             Assert.Equal("diary", site.View.m_blogname)
@@ -94,10 +99,11 @@ Public Class EditorTests
     End Sub
     <Fact> Public Sub ArticlesAreAddedEditedAndDeleted()
         Using site As New Site
-            site.WriteBlog("news", "News feed")
-            site.WriteArchive("news", 1, 2024, "January")
-            site.WriteArchive("news", 2, 2024, "February")
-            site.View.m_blogname = "news"
+            ' A blog name with a space has its archives under the name made valid for FTP.
+            site.WriteBlog("my news", "News feed")
+            site.WriteArchive("my_news", 1, 2024, "January")
+            site.WriteArchive("my_news", 2, 2024, "February")
+            site.View.m_blogname = "my news"
             site.OpenEditor()
             Dim tree = site.Ctl(Of TreeView)("TreeView1")
             Dim delete = site.Ctl(Of Button)("ButDeleteArticle")
@@ -134,9 +140,9 @@ Public Class EditorTests
             Assert.Equal({month}, tree.Nodes.Cast(Of TreeNode))
 
             site.CloseEditor()
-            Assert.False(IO.File.Exists(site.FilePath("news_02_2024.xml")))
+            Assert.False(IO.File.Exists(site.FilePath("my_news_02_2024.xml")))
             Dim saved As New Xml.XmlDocument
-            saved.Load(site.FilePath("news_" & DateTime.Now.ToString("MM_yyyy") & ".xml"))
+            saved.Load(site.FilePath("my_news_" & DateTime.Now.ToString("MM_yyyy") & ".xml"))
             Dim item = saved.SelectSingleNode("/blog/channel/item")
             Assert.Single(saved.SelectNodes("//item"))
             Assert.Equal({"Second", "Hello <b>world</b>", "./page.html", New DateTime(2024, 2, 10, 9, 30, 0).ToUniversalTime().ToString("r")}, _
@@ -295,7 +301,7 @@ Public Class EditorTests
         End Using
     End Sub
     <Fact> Public Sub ClosingTheEditorSavesTheBlogItsArchivesAndItsFeed()
-        Using site As New Site
+        Using site As New Site("blog site")
             site.WriteBlog("news", "News feed", True)
             site.WriteArchive("news", 3, 2024, "A1", "A2", "A3", "A4")
             site.WriteArchive("news", 2, 2024, "B1", "B2", "B3")

@@ -101,6 +101,8 @@ Public Class PublishTests
             v.m_mailto = ""
             Assert.StartsWith("[1,2,3,4,5,6,7,"""",", RunScriptCall(site))
             Assert.EndsWith(","""","""",0,0]", RunScriptCall(site))
+            v.m_textcomment = "Say ""hi"" \o/" & vbCrLf & "now"
+            Assert.EndsWith(",""Say \""hi\"" \\o/\r\nnow"","""",0,0]", RunScriptCall(site))
 
             v.m_blogname = "news"
             File.WriteAllText(site.FilePath("news_brss.xml"), "<rss/>")

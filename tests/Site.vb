@@ -5,14 +5,16 @@
 Public Class Site
     Implements IDisposable
 
-    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "blogsite-" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
+    Public ReadOnly Folder As String
     Public ReadOnly Kernel As CLMKernel
     Public ReadOnly Obj As CLMObject
     Public ReadOnly View As New OBJBView
     Public Window As Form
     Public Editor As TabBlogViewerElement
 
-    Public Sub New()
+    ''' <summary>The web folder's name starts with name.</summary>
+    Public Sub New(Optional ByVal name As String = "blogsite")
+        Folder = Path.Combine(Path.GetTempPath(), name & "-" & Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar
         Directory.CreateDirectory(Folder)
         Kernel = New CLMKernel(Folder)
         Obj = New CLMObject(Kernel, "BlogViewer1")
