@@ -269,7 +269,7 @@ Public Class OBJBView
 
     ' And does not short-circuit, so the .blog file is read even when the feed file is missing.
     ' The feed icon is shown only when both checks pass.
-    If (System.IO.File.Exists(m_kernel.WebPath & m_blogname & "_brss.xml") And GetGenerateRSSInBlog()) Then
+    If (System.IO.File.Exists(m_kernel.WebPath & PathUtilities.ValidateNameForFTP("", m_blogname) & "_brss.xml") And GetGenerateRSSInBlog()) Then
       graf.DrawImage(m_bmpDraw, xi, yi)
     End If
 
@@ -459,7 +459,7 @@ Public Class OBJBView
       buffer = buffer & str
     End If
 
-    Dim strRSS As String = m_kernel.WebPath & m_blogname & "_brss.xml"
+    Dim strRSS As String = m_kernel.WebPath & PathUtilities.ValidateNameForFTP("", m_blogname) & "_brss.xml"
     Dim generatersz As Boolean = GetGenerateRSSInBlog()
     If (System.IO.File.Exists(strRSS) And generatersz) Then
       buffer = buffer & "1,"

@@ -104,9 +104,10 @@ Public Class PublishTests
             v.m_textcomment = "Say ""hi"" \o/" & vbCrLf & "now"
             Assert.EndsWith(",""Say \""hi\"" \\o/\r\nnow"","""",0,0]", RunScriptCall(site))
 
-            v.m_blogname = "news"
-            File.WriteAllText(site.FilePath("news_brss.xml"), "<rss/>")
-            File.WriteAllText(site.FilePath("news.blog"), "<rss_feed><GenerateRSS>True</GenerateRSS></rss_feed>")
+            ' The feed of a blog name with a space is saved under the name made valid for FTP.
+            v.m_blogname = "my news"
+            File.WriteAllText(site.FilePath("my_news_brss.xml"), "<rss/>")
+            File.WriteAllText(site.FilePath("my news.blog"), "<rss_feed><GenerateRSS>True</GenerateRSS></rss_feed>")
             Assert.EndsWith(",1,0]", RunScriptCall(site))
         End Using
     End Sub
