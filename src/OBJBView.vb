@@ -326,6 +326,11 @@ Public Class OBJBView
     buffer = buffer & """" & lf.lfFaceName & """," & CInt(fnt.SizeInPoints) & "," & bold & "," & italic & ","
   End Sub
 
+  ''' <summary>text escaped for a double-quoted string of the page script.</summary>
+  Private Shared Function ScriptText(ByVal text As String) As String
+    Return text.Replace("\", "\\").Replace("""", "\""").Replace(vbCr, "\r").Replace(vbLf, "\n")
+  End Function
+
   Public Function GetGenerateRSSInBlog() As Boolean
     Try
       Dim fi As New IO.FileInfo(m_kernel.WebPath & m_blogname & ".blog")
@@ -448,14 +453,14 @@ Public Class OBJBView
     If m_textcomment = "" Then
       buffer = buffer & """"","
     Else
-      Dim str = """" & m_textcomment.Replace("\", "\\").Replace("""", "\""").Replace(vbCr, "\r").Replace(vbLf, "\n") & ""","
+      Dim str = """" & ScriptText(m_textcomment) & ""","
       buffer = buffer & str
     End If
 
     If m_mailto = "" Then
       buffer = buffer & """"","
     Else
-      Dim str = """" & m_mailto.Replace("\", "\\").Replace("""", "\""").Replace(vbCr, "\r").Replace(vbLf, "\n") & ""","
+      Dim str = """" & ScriptText(m_mailto) & ""","
       buffer = buffer & str
     End If
 
