@@ -178,7 +178,7 @@ Public Class OBJBView
   (ByVal graf As System.Drawing.Graphics, ByVal xi As Integer, ByVal yi As Integer, ByVal wi As Integer, ByVal hi As Integer)
 
     Dim r, v, b, dummy As Integer
-    Dim dummyd As Double
+    Dim found As Double
     Dim idummy As Integer
 
     ' The header band takes 10% of the height and the item body 80%, with the body capped at 150.
@@ -190,10 +190,10 @@ Public Class OBJBView
     ''''''''''''''''''''''''''''''''
     ' Background color of the object
     ''''''''''''''''''''''''''''''''
-    m_kernel.FindColorInPalette(m_color_bkc_objet, dummyd, r, v, b, idummy, -1)
+    m_kernel.FindColorInPalette(m_color_bkc_objet, found, r, v, b, idummy, -1)
     ' The background is filled only when the palette lookup reports 1. The text colours below are
     ' used whatever the lookup reports.
-    If dummyd = 1 Then
+    If found = 1 Then
       Using brush As New SolidBrush(Color.FromArgb(255, r, v, b))
         graf.FillRectangle(brush, xi, yi, wi, hi)
       End Using
@@ -202,8 +202,8 @@ Public Class OBJBView
     ''''''''''''''''''''''''''''''''
     ' Background color of the items
     ''''''''''''''''''''''''''''''''
-    m_kernel.FindColorInPalette(m_color_bkc_item, dummyd, r, v, b, idummy, -1)
-    If dummyd = 1 Then
+    m_kernel.FindColorInPalette(m_color_bkc_item, found, r, v, b, idummy, -1)
+    If found = 1 Then
       Using brush As New SolidBrush(Color.FromArgb(255, r, v, b))
         graf.FillRectangle(brush, xi - 1, yi + hi_header_footer, wi + 1, hi_body)
       End Using
@@ -220,7 +220,7 @@ Public Class OBJBView
     Dim fontdate As Font = m_lfdate.CreateFont
     Dim heightdate As Integer = graf.MeasureString("A", fontdate).Height
 
-    m_kernel.FindColorInPalette(m_color_tc_date, dummyd, r, v, b, idummy, -1)
+    m_kernel.FindColorInPalette(m_color_tc_date, found, r, v, b, idummy, -1)
     ' The preview stacks date, title and description from the top of the item body with 2-pixel
     ' gaps. The comment is aligned to the bottom of the body.
     TextRenderer.DrawText(graf, "8 xxxxx 2xxx 08:44:32", fontdate, _
@@ -231,7 +231,7 @@ Public Class OBJBView
     Dim fonttitle As Font = m_lftitle.CreateFont
     Dim heighttitle As Integer = graf.MeasureString("A", fonttitle).Height
 
-    m_kernel.FindColorInPalette(m_color_tc_title, dummyd, r, v, b, idummy, -1)
+    m_kernel.FindColorInPalette(m_color_tc_title, found, r, v, b, idummy, -1)
     TextRenderer.DrawText(graf, "LOREM IPSUM", fonttitle, _
                           New Point(xi, yi + hi_header_footer + 1 + heightdate + 2), _
                           Color.FromArgb(r, v, b), TextFormatFlags.NoPrefix)
@@ -240,7 +240,7 @@ Public Class OBJBView
     Dim fontdesc As Font = m_lfdescription.CreateFont
     Dim heightdesc As Integer = graf.MeasureString("A", fontdesc).Height
 
-    m_kernel.FindColorInPalette(m_color_tc_description, dummyd, r, v, b, idummy, -1)
+    m_kernel.FindColorInPalette(m_color_tc_description, found, r, v, b, idummy, -1)
     TextRenderer.DrawText(graf, "Lorem ipsum dolor", fontdesc, _
                           New Point(xi, yi + hi_header_footer + 1 + heightdate + 2 + heighttitle + 2), _
                           Color.FromArgb(r, v, b), TextFormatFlags.NoPrefix)
@@ -248,7 +248,7 @@ Public Class OBJBView
     ' Comment
     Dim fontcomment As Font = m_lfcomment.CreateFont
     Dim heightcomment As Integer = graf.MeasureString("A", fontcomment).Height
-    m_kernel.FindColorInPalette(m_color_tc_comment, dummyd, r, v, b, idummy, -1)
+    m_kernel.FindColorInPalette(m_color_tc_comment, found, r, v, b, idummy, -1)
     TextRenderer.DrawText(graf, m_textcomment, fontcomment, _
                           New Point(xi, yi + hi_header_footer + hi_body - heightcomment - 1), _
                           Color.FromArgb(r, v, b), TextFormatFlags.NoPrefix)
@@ -257,9 +257,9 @@ Public Class OBJBView
     fontdesc.Dispose()
     fontcomment.Dispose()
 
-    ' dummyd still holds the result of the last palette lookup, which is for the comment colour.
+    ' found still holds the result of the last palette lookup, which is for the comment colour.
     ' Reordering the lookups above would change when the thumbnail placeholder is drawn.
-    If dummyd = 1.0 Then
+    If found = 1.0 Then
       Dim w = 40
       Dim h = 30
       ' This draws a 40×30 placeholder 5 pixels from the right edge, level with the title row.
@@ -287,13 +287,13 @@ Public Class OBJBView
 
     ' background color
     Dim r, v, b, dummy As Integer
-    Dim dummyd As Double
-    m_kernel.FindColorInPalette(m_color_bkc_objet, dummyd, r, v, b, dummy, -1)
+    Dim found As Double
+    m_kernel.FindColorInPalette(m_color_bkc_objet, found, r, v, b, dummy, -1)
 
     Dim bkc As String = ""
     ' Right("00" & Hex(n), 2) pads each channel to two hex digits, so 10, 200, 5 becomes #0AC805.
     ' When the lookup reports 0, no background rule is emitted.
-    If dummyd <> 0 Then bkc = "background-color:#" & Right("00" & Hex(r), 2) & Right("00" & Hex(v), 2) & Right("00" & Hex(b), 2) & ";"
+    If found <> 0 Then bkc = "background-color:#" & Right("00" & Hex(r), 2) & Right("00" & Hex(v), 2) & Right("00" & Hex(b), 2) & ";"
 
     fio.WriteString _
     ("#" & userid & "Inner {visibility:inherit;overflow:auto;position:relative;z-index:" & zindex & ";" & _
@@ -370,11 +370,11 @@ Public Class OBJBView
     End If
 
     Dim col_bac_item_r, col_bac_item_g, col_bac_item_b, dummyi As Integer
-    Dim dummyd As Double
-    m_kernel.FindColorInPalette(m_color_bkc_item, dummyd, col_bac_item_r, col_bac_item_g, col_bac_item_b, dummyi, -1)
+    Dim found As Double
+    m_kernel.FindColorInPalette(m_color_bkc_item, found, col_bac_item_r, col_bac_item_g, col_bac_item_b, dummyi, -1)
     ' An unresolved colour is exported as an empty string literal, and a resolved one as
     ' "#RRGGBB".
-    If dummyd = 0 Then
+    If found = 0 Then
       buffer = buffer & """"","
     Else
       buffer = buffer & """#" & _
@@ -385,8 +385,8 @@ Public Class OBJBView
     End If
 
     Dim col_date_r, col_date_g, col_date_b As Integer
-    m_kernel.FindColorInPalette(m_color_tc_date, dummyd, col_date_r, col_date_g, col_date_b, dummyi, -1)
-    If dummyd = 0 Then
+    m_kernel.FindColorInPalette(m_color_tc_date, found, col_date_r, col_date_g, col_date_b, dummyi, -1)
+    If found = 0 Then
       buffer = buffer & """"","
     Else
       buffer = buffer & """#" & _
@@ -397,8 +397,8 @@ Public Class OBJBView
     End If
 
     Dim col_title_r, col_title_g, col_title_b As Integer
-    m_kernel.FindColorInPalette(m_color_tc_title, dummyd, col_title_r, col_title_g, col_title_b, dummyi, -1)
-    If dummyd = 0 Then
+    m_kernel.FindColorInPalette(m_color_tc_title, found, col_title_r, col_title_g, col_title_b, dummyi, -1)
+    If found = 0 Then
       buffer = buffer & """"","
     Else
       buffer = buffer & """#" & _
@@ -409,8 +409,8 @@ Public Class OBJBView
     End If
 
     Dim col_description_r, col_description_g, col_description_b As Integer
-    m_kernel.FindColorInPalette(m_color_tc_description, dummyd, col_description_r, col_description_g, col_description_b, dummyi, -1)
-    If dummyd = 0 Then
+    m_kernel.FindColorInPalette(m_color_tc_description, found, col_description_r, col_description_g, col_description_b, dummyi, -1)
+    If found = 0 Then
       buffer = buffer & """"","
     Else
       buffer = buffer & """#" & _
@@ -421,8 +421,8 @@ Public Class OBJBView
     End If
 
     Dim col_comment_r, col_comment_g, col_comment_b As Integer
-    m_kernel.FindColorInPalette(m_color_tc_comment, dummyd, col_comment_r, col_comment_g, col_comment_b, dummyi, -1)
-    If dummyd = 0 Then
+    m_kernel.FindColorInPalette(m_color_tc_comment, found, col_comment_r, col_comment_g, col_comment_b, dummyi, -1)
+    If found = 0 Then
       buffer = buffer & """"","
     Else
       buffer = buffer & """#" & _
@@ -465,8 +465,8 @@ Public Class OBJBView
     End If
 
     Dim strRSS As String = m_kernel.WebPath & PathUtilities.ValidateNameForFTP("", m_blogname) & "_brss.xml"
-    Dim generatersz As Boolean = GetGenerateRSSInBlog()
-    If (System.IO.File.Exists(strRSS) And generatersz) Then
+    Dim generaterss As Boolean = GetGenerateRSSInBlog()
+    If (System.IO.File.Exists(strRSS) And generaterss) Then
       buffer = buffer & "1,"
     Else
       buffer = buffer & "0,"

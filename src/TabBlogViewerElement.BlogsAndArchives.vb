@@ -32,7 +32,7 @@ Partial Public Class TabBlogViewerElement
         Dim fic As IO.FileInfo
         Dim basefilename As String
         Dim nameoftreenodechild As String
-        Dim transidtab As String
+        Dim dayarticle As String
 
         Dim fiwork = New System.IO.FileInfo(Me.m_filename)
         Dim reel_basefilename As String = Mid$(fiwork.Name, 1, fiwork.Name.Length - fiwork.Extension.Length)
@@ -61,7 +61,7 @@ Partial Public Class TabBlogViewerElement
                     ' The month node carries the whole document, and each article node carries its
                     ' item element. Edits to an item therefore land in that document.
                     nodemonth.Tag = xmldoc
-                    InsertNodeInTreview(Me.TreeView1, nodemonth)
+                    InsertNodeInTreeview(Me.TreeView1, nodemonth)
 
                     ' Récupération des articles
                     xmlmainlist = xmldoc.GetElementsByTagName("item")
@@ -106,7 +106,7 @@ Partial Public Class TabBlogViewerElement
                         ' differently shaped date makes CInt throw, and the Catch then skips the
                         ' remaining items of that file.
                         datearticle = Mid$(pubdate, 5, 3)
-                        transidtab = Format(CInt(datearticle), "00")
+                        dayarticle = Format(CInt(datearticle), "00")
 
                         linktoshow = xmlnodechild.SelectSingleNode("link").InnerText
                         ' A link that is non-empty and starts neither with "http" (this covers
@@ -121,7 +121,7 @@ Partial Public Class TabBlogViewerElement
                             xmlnodechild.SelectSingleNode("thumbnail").InnerText = ("./" & linktoshow)
                         End If
 
-                        nameoftreenodechild = transidtab & " - " & titlearticle
+                        nameoftreenodechild = dayarticle & " - " & titlearticle
                         Dim nodearticle As New TreeNode(nameoftreenodechild)
                         nodearticle.Tag = xmlnodechild
                         nodemonth.Nodes.Add(nodearticle)
@@ -201,17 +201,17 @@ Partial Public Class TabBlogViewerElement
     ''' Mid(1, 2) and year = Mid(4, 4). A node goes before the first older one. For example, "02
     ''' 2024" lands between "03 2024" and "01 2024". Equal dates go after the existing ones.
     ''' </summary>
-    Private Sub InsertNodeInTreview(ByRef treeview As System.Windows.Forms.TreeView, ByVal nodetoinsert As System.Windows.Forms.TreeNode)
-        Dim previousnodeincremented As Integer = CInt(Mid$(nodetoinsert.Text, 1, 2))
-        Dim previousnodeyear As Integer = CInt(Mid$(nodetoinsert.Text, 4, 4))
-        Dim currentnodeincrementedref As Integer
-        Dim currentnodeyearref As Integer
+    Private Sub InsertNodeInTreeview(ByRef treeview As System.Windows.Forms.TreeView, ByVal nodetoinsert As System.Windows.Forms.TreeNode)
+        Dim newnodemonth As Integer = CInt(Mid$(nodetoinsert.Text, 1, 2))
+        Dim newnodeyear As Integer = CInt(Mid$(nodetoinsert.Text, 4, 4))
+        Dim currentnodemonth As Integer
+        Dim currentnodeyear As Integer
         Dim currentnodetree As System.Windows.Forms.TreeNode
         Dim idtab As Integer = 0
         For Each currentnodetree In treeview.Nodes
-            currentnodeincrementedref = CInt(Mid$(currentnodetree.Text, 1, 2))
-            currentnodeyearref = CInt(Mid$(currentnodetree.Text, 4, 4))
-            If ((previousnodeyear > currentnodeyearref) Or (previousnodeyear = currentnodeyearref And previousnodeincremented > currentnodeincrementedref)) Then
+            currentnodemonth = CInt(Mid$(currentnodetree.Text, 1, 2))
+            currentnodeyear = CInt(Mid$(currentnodetree.Text, 4, 4))
+            If ((newnodeyear > currentnodeyear) Or (newnodeyear = currentnodeyear And newnodemonth > currentnodemonth)) Then
                 treeview.Nodes.Insert(idtab, nodetoinsert)
                 Exit Sub
             End If
@@ -365,7 +365,7 @@ Partial Public Class TabBlogViewerElement
 
 #End Region
 
-    Private Sub SC_PenelTE_CallBackProc(ByRef m As System.Windows.Forms.Message) Handles SC_PanelTE.CallBackProc
+    Private Sub SC_PanelTE_CallBackProc(ByRef m As System.Windows.Forms.Message) Handles SC_PanelTE.CallBackProc
         Select Case m.Msg
             ' Message &H87 is WM_GETDLGCODE. Answering &H4 (DLGC_WANTALLKEYS) keeps every key, Tab
             ' and Enter included, in the text zone instead of letting the form use it for

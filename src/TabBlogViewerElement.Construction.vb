@@ -42,16 +42,16 @@ Partial Public Class TabBlogViewerElement
 
         Me.m_blogviewer = objmanage
         Me.m_objwrp = obj
-        Dim Laglang As String
+        Dim applicationlanguage As String
 
         ' The kernel must be fetched first; the language, font and web path all come from it.
         m_objwrp.GetKernel(m_kernel)
 
 
-        m_kernel.GetAppliactionLanguage(Laglang)
+        m_kernel.GetAppliactionLanguage(applicationlanguage)
         ' The application language must contain a hyphen, e.g. "fr-FR" gives lang "fr" and slang
         ' "FR"; with no hyphen, reading element 1 throws IndexOutOfRangeException.
-        Dim tabl_lang() As String = Laglang.Split(CChar("-"))
+        Dim tabl_lang() As String = applicationlanguage.Split(CChar("-"))
         Me.lang = tabl_lang(0)
         Me.slang = tabl_lang(1)
 

@@ -251,7 +251,7 @@ Partial Public Class TabBlogViewerElement
       Me.UpdatePreview()
    End Sub
 
-   Private Sub UcLibColorTC_Commnent_SettingChanged() Handles UcLibColorTC_Comment.SettingChanged
+   Private Sub UcLibColorTC_Comment_SettingChanged() Handles UcLibColorTC_Comment.SettingChanged
       If Not m_blnInitDone Then Exit Sub
 
       m_kernel.PushUndoModifyObject(m_objwrp, False)
@@ -427,7 +427,7 @@ Partial Public Class TabBlogViewerElement
    End Sub
 
    Private Sub ButRSSImageURL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButRSSImageURL.Click
-      Dim sfole As String
+      Dim sfile As String
       Dim dfile As String
 
       Dim form As New ClassOpenFile
@@ -436,13 +436,13 @@ Partial Public Class TabBlogViewerElement
       ' Only a "./" path is resolved against WebPath as the dialog's start file. Any other text
       ' leaves the start file unset.
       If tbRSSImageURL.Text.StartsWith("./") Then
-         sfole = m_kernel.WebPath & Mid(tbRSSImageURL.Text, 3)
+         sfile = m_kernel.WebPath & Mid(tbRSSImageURL.Text, 3)
       End If
 
-      sfole = form.GetImageFile(Me, sfole, False)
-      If sfole = "" Then Exit Sub
+      sfile = form.GetImageFile(Me, sfile, False)
+      If sfile = "" Then Exit Sub
 
-      Dim fi As New FileInfo(sfole)
+      Dim fi As New FileInfo(sfile)
       Dim bmp As CBmp
       Dim file As String = fi.Name
       ' The copy keeps the source name made valid for FTP, placed in the folder of m_filename.
@@ -452,13 +452,13 @@ Partial Public Class TabBlogViewerElement
       dfile = newpath.DirectoryName & "\" & file
 
       ' No copy is made when source and target are the same path, ignoring case.
-      If sfole.ToLower <> dfile.ToLower Then
+      If sfile.ToLower <> dfile.ToLower Then
          ' GIF, JPEG and PNG are copied as they are, overwriting any existing file. Other formats
          ' are converted to JPEG by replacing the extension, so "photo.tiff" becomes "photo.jpg".
          If fi.Extension.ToLower = ".gif" Or fi.Extension.ToLower = ".jpg" Or fi.Extension.ToLower = ".jpeg" Or fi.Extension.ToLower = ".png" Then
             fi.CopyTo(dfile, True)
          Else
-            bmp = New CBmp(sfole)
+            bmp = New CBmp(sfile)
             dfile = Mid(dfile, 1, dfile.Length - fi.Extension.Length) & ".jpg"
             bmp.Export(dfile, Drawing.Imaging.ImageFormat.Jpeg)
          End If
@@ -472,7 +472,7 @@ Partial Public Class TabBlogViewerElement
    End Sub
 
    Private Sub ButItemLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButItemLink.Click
-      Dim sfole As String
+      Dim sfile As String
       Dim filter As String
       filter = "(*.htm,*.html,*.asp,*.php)|*.htm;*.html;*.asp;*.php|(*.*)|*.*"
 
@@ -489,12 +489,12 @@ Partial Public Class TabBlogViewerElement
       opendlg.ValidateNames = True
 
       opendlg.ShowDialog(Me.Parent)
-      sfole = opendlg.FileName
+      sfile = opendlg.FileName
       opendlg.Dispose()
 
-      If sfole = "" Then Exit Sub
+      If sfile = "" Then Exit Sub
 
-      Dim fi As New FileInfo(sfole)
+      Dim fi As New FileInfo(sfile)
 
       ' The browse folder is remembered even when the choice is rejected below.
       m_path_link = fi.DirectoryName
@@ -508,26 +508,26 @@ Partial Public Class TabBlogViewerElement
       End If
       ' Skips the folder plus its trailing backslash. For example, page folder C:\site and file
       ' C:\site\blog\a.htm give "blog\a.htm", which becomes "./blog/a.htm".
-      Dim file2 As String = Mid(sfole, ff.DirectoryName.Length + 2)
+      Dim file2 As String = Mid(sfile, ff.DirectoryName.Length + 2)
       Me.tbItemLink.Text = "./" & file2.Replace("\", "/")
       m_modified = CType(True, String)
    End Sub
 
    Private Sub ButItemThumbnail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButItemThumbnail.Click
-      Dim sfole As String
+      Dim sfile As String
       Dim dfile As String
 
       Dim form As New ClassOpenFile
       form.m_kernel = m_kernel
 
       If Me.tbItemThumbnail.Text.StartsWith("./") Then
-         sfole = m_kernel.WebPath & Mid(Me.tbItemThumbnail.Text, 3)
+         sfile = m_kernel.WebPath & Mid(Me.tbItemThumbnail.Text, 3)
       End If
 
-      sfole = form.GetImageFile(Me, sfole, False)
-      If sfole = "" Then Exit Sub
+      sfile = form.GetImageFile(Me, sfile, False)
+      If sfile = "" Then Exit Sub
 
-      Dim fi As New FileInfo(sfole)
+      Dim fi As New FileInfo(sfile)
       Dim bmp As CBmp
       Dim file As String = fi.Name
       file = LMWebCreatorCommon.PathUtilities.ValidateNameForFTP("", file)
@@ -535,11 +535,11 @@ Partial Public Class TabBlogViewerElement
       Dim newpath As New FileInfo(m_filename)
       dfile = newpath.DirectoryName & "\" & file
 
-      If sfole.ToLower <> dfile.ToLower Then
+      If sfile.ToLower <> dfile.ToLower Then
          If fi.Extension.ToLower = ".gif" Or fi.Extension.ToLower = ".jpg" Or fi.Extension.ToLower = ".jpeg" Or fi.Extension.ToLower = ".png" Then
             fi.CopyTo(dfile, True)
          Else
-            bmp = New CBmp(sfole)
+            bmp = New CBmp(sfile)
             dfile = Mid(dfile, 1, dfile.Length - fi.Extension.Length) & ".jpg"
             bmp.Export(dfile, Drawing.Imaging.ImageFormat.Jpeg)
          End If
