@@ -177,7 +177,7 @@ Public Class OBJBView
   Public Overrides Sub Draw _
   (ByVal graf As System.Drawing.Graphics, ByVal xi As Integer, ByVal yi As Integer, ByVal wi As Integer, ByVal hi As Integer)
 
-    Dim r, v, b, dummy As Integer
+    Dim r, v, b As Integer
     Dim found As Double
     Dim idummy As Integer
 
@@ -365,8 +365,7 @@ Public Class OBJBView
     If m_blogname = "" Then
       buffer = buffer & """"","
     Else
-      Dim str = """" & m_blogname & ""","
-      buffer = buffer & str
+      buffer = buffer & """" & m_blogname & ""","
     End If
 
     Dim col_bac_item_r, col_bac_item_g, col_bac_item_b, dummyi As Integer
@@ -453,15 +452,13 @@ Public Class OBJBView
     If m_textcomment = "" Then
       buffer = buffer & """"","
     Else
-      Dim str = """" & ScriptText(m_textcomment) & ""","
-      buffer = buffer & str
+      buffer = buffer & """" & ScriptText(m_textcomment) & ""","
     End If
 
     If m_mailto = "" Then
       buffer = buffer & """"","
     Else
-      Dim str = """" & ScriptText(m_mailto) & ""","
-      buffer = buffer & str
+      buffer = buffer & """" & ScriptText(m_mailto) & ""","
     End If
 
     Dim strRSS As String = m_kernel.WebPath & PathUtilities.ValidateNameForFTP("", m_blogname) & "_brss.xml"

@@ -79,7 +79,7 @@ Partial Public Class TabBlogViewerElement
     ''' for later SelectSingleNode(...).InnerText reads, but it moves to the end of its siblings.
     ''' The child must already exist.
     ''' </summary>
-    Private Function ClearXMLNode(ByVal node As XmlNode, ByVal field As String)
+    Private Sub ClearXMLNode(ByVal node As XmlNode, ByVal field As String)
         Dim parent As XmlNode = node
         Dim child As XmlNode = parent.SelectSingleNode(field)
 
@@ -89,7 +89,7 @@ Partial Public Class TabBlogViewerElement
         current = node.OwnerDocument.CreateElement(field)
         parent.AppendChild(current)
 
-    End Function
+    End Sub
 
     ''' <summary>
     ''' Fits the image into a 120 x 90 box, keeping its aspect ratio; smaller images are scaled up.
@@ -103,7 +103,6 @@ Partial Public Class TabBlogViewerElement
 
         Dim parentnode As XmlNode = m_currenttreenode.Tag
 
-        Dim bmpfile As String
         Dim bmp As New CBmp(filename)
         Dim width As Integer = 120
         Dim height As Integer = 90
@@ -217,8 +216,6 @@ Partial Public Class TabBlogViewerElement
         ' current node it returns at once, so the form's contents at that moment are not written
         ' into the article edited before.
         m_currenttreenode = Nothing
-
-        Dim thisday As DateTime = New DateTime()
 
         Dim doc As XmlDocument
         Dim folderxmllayout As String
@@ -516,8 +513,6 @@ Partial Public Class TabBlogViewerElement
     Private Sub SaveRSS()
         Dim FileName As String
         Dim xmlstring As String
-        Dim xmlelem As XmlElement
-        Dim xmlattr As XmlAttribute
 
         ' No feed file is written when RSS is off.
         If Me.CheckBoxRSS.Checked = False Then

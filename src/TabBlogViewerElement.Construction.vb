@@ -63,11 +63,11 @@ Partial Public Class TabBlogViewerElement
         Me.m_te.Init(Me.PanelTE.Handle, Me.m_kernel.GetObjTextFont())
 
         ' Both the blog and link paths start at the site's web folder.
-        Me.m_path_blog = CType(m_kernel, LMHypKernelWrp11.ILMKernel).WebPath
-        Me.m_path_link = CType(m_kernel, LMHypKernelWrp11.ILMKernel).WebPath
+        Me.m_path_blog = m_kernel.WebPath
+        Me.m_path_link = m_kernel.WebPath
 
         ' Searches only the top level of WebPath, not subfolders.
-        Dim FindFile() As String = Directory.GetFiles(CType(m_kernel, LMHypKernelWrp11.ILMKernel).WebPath, "*.blog")
+        Dim FindFile() As String = Directory.GetFiles(m_kernel.WebPath, "*.blog")
 
 
         ' NbBLOG holds the highest array index, not the file count: three .blog files give 2, and

@@ -37,8 +37,6 @@ Partial Public Class TabBlogViewerElement
             Me.ButItemThumbnail.Enabled = False
             Me.ButRSSImageURL.Enabled = False
          Else
-            Dim fi As New FileInfo(m_filename2)
-            Dim without_ext As String = Mid(fi.Name, 1, fi.Name.Length - fi.Extension.Length)
             ButItemLink.Enabled = True
             Me.ButItemThumbnail.Enabled = True
             Me.ButRSSImageURL.Enabled = True
@@ -48,7 +46,7 @@ Partial Public Class TabBlogViewerElement
 
    ''' <summary>
    ''' The dirty flag is a Boolean exposed as a String. True round-trips as CStr(True) = "True" and
-   ''' CBool("True") = True, so callers assign CType(True, String).
+   ''' CBool("True") = True, so callers assign True and False.
    ''' </summary>
    Private Property m_modified() As String
       Get
@@ -377,53 +375,53 @@ Partial Public Class TabBlogViewerElement
 
 
    Private Sub tbRSSTilte_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRSSTilte.TextChanged
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub tbRSSLink_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRSSLink.TextChanged
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub tbRSSDescription_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRSSDescription.TextChanged
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub tbRSSMaxEntries_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRSSMaxEntries.TextChanged
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub tbRSSImageURL_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRSSImageURL.TextChanged
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub tbRSSLanguage_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRSSLanguage.TextChanged
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub tbRSSCategory_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRSSCategory.TextChanged
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub tbRSSTTL_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRSSTTL.TextChanged
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub tbRSSCopyright_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRSSCopyright.TextChanged
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub tbRSSEmailEditor_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRSSEmailEditor.TextChanged
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub tbRSSEmailWebMaster_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbRSSEmailWebMaster.TextChanged
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub CheckBoxRSS_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxRSS.CheckedChanged
       ' The RSS options stay disabled while the blog has no name, even when RSS is checked.
       PanelRSS.Enabled = CheckBoxRSS.Checked And m_blogviewer.m_blogname <> ""
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub ButRSSImageURL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButRSSImageURL.Click
@@ -468,7 +466,7 @@ Partial Public Class TabBlogViewerElement
       ' The stored URL is always relative to the page folder, as "./name".
       tbRSSImageURL.Text = "./" & fi.Name
 
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub ButItemLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButItemLink.Click
@@ -510,7 +508,7 @@ Partial Public Class TabBlogViewerElement
       ' C:\site\blog\a.htm give "blog\a.htm", which becomes "./blog/a.htm".
       Dim file2 As String = Mid(sfile, ff.DirectoryName.Length + 2)
       Me.tbItemLink.Text = "./" & file2.Replace("\", "/")
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub ButItemThumbnail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButItemThumbnail.Click
@@ -550,7 +548,7 @@ Partial Public Class TabBlogViewerElement
 
       ' Thumbnail size is read from the copied or converted file, not from the source.
       Me.UpdateWHThumbnail(dfile)
-      m_modified = CType(True, String)
+      m_modified = True
    End Sub
 
    Private Sub ButBold_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButBold.Click
