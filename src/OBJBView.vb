@@ -269,7 +269,7 @@ Public Class OBJBView
 
     ' And does not short-circuit, so the .blog file is read even when the feed file is missing.
     ' The feed icon is shown only when both checks pass.
-    If (System.IO.File.Exists(m_kernel.WebPath & PathUtilities.ValidateNameForFTP("", m_blogname) & "_brss.xml") And GetGenerateRSSInBlog()) Then
+    If (System.IO.File.Exists(FeedFile()) And GetGenerateRSSInBlog()) Then
       graf.DrawImage(m_bmpDraw, xi, yi)
     End If
 
@@ -329,6 +329,11 @@ Public Class OBJBView
   ''' <summary>text escaped for a double-quoted string of the page script.</summary>
   Private Shared Function ScriptText(ByVal text As String) As String
     Return text.Replace("\", "\\").Replace("""", "\""").Replace(vbCr, "\r").Replace(vbLf, "\n")
+  End Function
+
+  ''' <summary>The blog's feed, saved by the editor tab under the blog name made valid for FTP.</summary>
+  Private Function FeedFile() As String
+    Return m_kernel.WebPath & PathUtilities.ValidateNameForFTP("", m_blogname) & "_brss.xml"
   End Function
 
   Public Function GetGenerateRSSInBlog() As Boolean
@@ -461,7 +466,7 @@ Public Class OBJBView
       buffer = buffer & """" & ScriptText(m_mailto) & ""","
     End If
 
-    Dim strRSS As String = m_kernel.WebPath & PathUtilities.ValidateNameForFTP("", m_blogname) & "_brss.xml"
+    Dim strRSS As String = FeedFile()
     Dim generaterss As Boolean = GetGenerateRSSInBlog()
     If (System.IO.File.Exists(strRSS) And generaterss) Then
       buffer = buffer & "1,"
