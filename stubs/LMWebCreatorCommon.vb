@@ -9,15 +9,15 @@ Namespace LMWebCreatorCommon
         ''' <summary>Makes name, a name in folder, safe for FTP: every character but letters, digits,
         ''' "_", ".", "-" and path separators becomes "_".</summary>
         Public Function ValidateNameForFTP(ByVal folder As String, ByVal name As String) As String
-            Dim rest As New Text.StringBuilder
+            Dim valid As New Text.StringBuilder
             For Each c As Char In name
                 If (c >= "a"c AndAlso c <= "z"c) OrElse (c >= "A"c AndAlso c <= "Z"c) OrElse (c >= "0"c AndAlso c <= "9"c) OrElse "_.-/\".IndexOf(c) >= 0 Then
-                    rest.Append(c)
+                    valid.Append(c)
                 Else
-                    rest.Append("_"c)
+                    valid.Append("_"c)
                 End If
             Next
-            Return rest.ToString()
+            Return valid.ToString()
         End Function
 
         ''' <summary>The path of file relative to the folder basePath, as ".\sub\page.ext".</summary>
